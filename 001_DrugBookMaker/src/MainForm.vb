@@ -57,7 +57,7 @@ Public Class MainForm
             ' string exists. Once a settings file has set one, choosing another drug file keeps
             ' that database.
             If ConString = "" Then
-                mdb_file_name = TextBox1.Text.Substring(0, TextBox1.Text.LastIndexOf("\")) & "\printdata.mdb"
+                mdb_file_name = IO.Path.Combine(IO.Path.GetDirectoryName(TextBox1.Text), "printdata.mdb")
                 ConString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & _
                              mdb_file_name
             End If
@@ -460,7 +460,7 @@ Public Class MainForm
         tyuudan = False
 
         If ConString = "" Then
-            mdb_file_name = TextBox1.Text.Substring(0, TextBox1.Text.LastIndexOf("\")) & "\printdata.mdb"
+            mdb_file_name = IO.Path.Combine(IO.Path.GetDirectoryName(TextBox1.Text), "printdata.mdb")
             ConString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & _
                          mdb_file_name
         End If

@@ -1,0 +1,10 @@
+namespace WindowsApplication1
+{
+	static class Program
+	{
+		static void Main()
+		{
+			System.Windows.Forms.Application.Run(new Form1());
+		}
+	}
+}
