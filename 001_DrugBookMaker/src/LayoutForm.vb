@@ -38,7 +38,7 @@ Public Class LayoutForm
         DataGridView1.DataSource = clmdt
 
         'ページ番号、ヘッダー
-        pagedt = MakeTable("", GetType(String), "表示1", GetType(Boolean), "表示2", GetType(Boolean), _
+        pagedt = MakeTable("項目", GetType(String), "表示1", GetType(Boolean), "表示2", GetType(Boolean), _
             "x", GetType(Integer), "y", GetType(Integer), "幅", GetType(Integer), "高さ", GetType(Integer), _
             "フォント", GetType(String), "サイズ", GetType(Single), "太字", GetType(Boolean), _
             "斜体", GetType(Boolean), "下線", GetType(Boolean), "前", GetType(String), "後", GetType(String))
@@ -66,7 +66,8 @@ Public Class LayoutForm
         'OK
         Dim i As Integer
         Dim r As DataRow
-        Validate()
+        DataGridView1.EndEdit()
+        DataGridView2.EndEdit()
         For i = 0 To clmdt.Rows.Count - 1
             r = clmdt.Rows(i)
             clmnm(i) = r(0).ToString

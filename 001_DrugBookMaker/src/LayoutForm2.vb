@@ -28,7 +28,7 @@ Public Class LayoutForm2
         'OK
         Dim i As Integer
         Dim r As DataRow
-        Validate()
+        DataGridView1.EndEdit()
         For i = 0 To serstr.Length - 1
             r = inddt.Rows(i)
             indck1(i) = r(1)
