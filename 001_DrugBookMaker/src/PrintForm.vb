@@ -253,6 +253,8 @@ Public Class PrintForm
         Call PrePrint()
         PrintDialog1.Document = PrintDocument1
         If PrintDialog1.ShowDialog() = DialogResult.OK Then
+            ' Mono's preview and print dialog each leave their print controller on the document.
+            PrintDocument1.PrintController = New Printing.StandardPrintController
             PrintDocument1.Print()
         End If
     End Sub

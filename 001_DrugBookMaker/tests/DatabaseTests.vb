@@ -90,7 +90,7 @@ Public Class DatabaseTests
     End Sub
 
     <Fact>
-    Sub PrintFormPrintsTheIndexToThePrinter()
+    Sub PrintFormPrintsTheIndexToThePrinterBetweenPreviews()
         Dim outDir = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
         Directory.CreateDirectory(outDir)
         Dim before = Directory.GetFiles(outDir).Length
@@ -103,8 +103,15 @@ Public Class DatabaseTests
                 p.RadioButton3.Checked = True
                 p.ComboBox1.Text = "A4"
                 p.ComboBox2.Text = "普通"
+                Dim first = AnswerPreview()
+                p.Button1.PerformClick()
                 Answer(Function(d) d.GetType().Name = "DialogForm", Sub(d) d.AcceptButton.PerformClick())
                 p.Button2.PerformClick()
+                Dim second = AnswerPreview()
+                p.Button1.PerformClick()
+                Assert.Equal(3, first.Count)
+                Assert.Equal(3, second.Count)
+                Assert.All(first.Concat(second), Sub(pg) Assert.True(Ink(pg) > 500))
             End Using
         End Using
         Dim waited = 0
@@ -112,6 +119,8 @@ Public Class DatabaseTests
             Threading.Thread.Sleep(500)
             waited += 500
         End While
+        ' A preview that printed would be a second job, close behind the first.
+        Threading.Thread.Sleep(5000)
         Assert.Equal(before + 1, Directory.GetFiles(outDir).Length)
     End Sub
 
