@@ -150,10 +150,9 @@ Public Class MainForm
                 While Not parser.EndOfData
                     'フィールドを読み込む
                     fields = parser.ReadFields()
-                    ' LineNumber is the next line to read. It is 2 right after a first record that
-                    ' filled one line and was not the last line. That record fixes the column
-                    ' count, and the columns are named C0, C1 and so on.
-                    If parser.LineNumber = 2 Then
+                    ' The first record fixes the column count, and the columns are named C0, C1
+                    ' and so on.
+                    If sdt.Columns.Count = 0 Then
                         For c = 0 To UBound(fields, 1)
                             sdt.Columns.Add("C" & c)
                         Next
@@ -389,8 +388,8 @@ Public Class MainForm
         Dim kiso As String
 
 
-        ' Characters that must not start a line. When one of these pushes a line past W, it stays
-        ' on that line, which may then run slightly wider than W.
+        ' Characters that must not start a line. When one of these, or a character alone on its
+        ' line, pushes a line past W, it stays on that line, which may then run wider than W.
         kiso = "!"",.)}、。」，．）｝"
 
         gr = Me.CreateGraphics()
@@ -399,6 +398,7 @@ Public Class MainForm
             AddPdtt(print_page, X, Y + hy, W, H, F.Name, _
             F.Size, F.Bold, F.Italic, F.Underline, S)
             the_h = H
+            gr.Dispose()
         Else
             ' Line height at 100 DPI, which is in hundredths of an inch to match the positions.
             c_h = F.GetHeight(100) '一行高さ
@@ -418,7 +418,7 @@ Public Class MainForm
                 ' gives hundredths of an inch, so 192 pixels at 96 DPI is 200.
                 gr_w = gr.MeasureString(s4, F).Width / gr.DpiX.ToString * 100
                 If gr_w > W Then
-                    If kiso.Contains(S(i)) Then
+                    If kiso.Contains(S(i)) Or s4.Length = 1 Then
                         s2 = s4
                     Else
                         ' The character that overflowed is taken off and i is stepped back, so it
@@ -970,7 +970,7 @@ Public Class MainForm
         print_ho(0) = clmh(sorted_cl(0)) / 25.4 * 100
         ' An empty cell takes no height and adds no row, even when the field has a prefix or
         ' suffix.
-        If sdt.Rows(no).item(sorted_cl(0)) = "" Then
+        If sdt.Rows(no).item(sorted_cl(0)).ToString = "" Then
             print_h(0) = 0
         Else
             ' When a record repeats the previous record's code, a field marked with clmck3 prints
@@ -1175,6 +1175,7 @@ Public Class MainForm
                 rect.Height = gp(i).Item("H")
                 e.Graphics.DrawString(gp(i).Item("S"), fo, Brushes.Black, rect)
             End If
+            fo.Dispose()
         Next
 
         e.Graphics.DrawString(page_str1 & current_page & page_str2, page_font, _
@@ -1718,11 +1719,10 @@ Public Class MainForm
             Dim no As String
             Dim myWriter As System.IO.StreamWriter
 
-            myWriter = My.Computer.FileSystem.OpenTextFileWriter( _
-            SaveFileDialog1.FileName, False)
             If SaveFileDialog1.FileName <> set_file_name Then
                 myFileName = SaveFileDialog1.FileName.Substring(0, SaveFileDialog1.FileName.LastIndexOf(".")) + ".mdb"
-                If (File.Exists(mdb_file_name)) Then
+                ' A name whose .mdb is the current database keeps that file as it is.
+                If (File.Exists(mdb_file_name)) And myFileName <> mdb_file_name Then
                     If (File.Exists(myFileName)) Then
                         File.Delete(myFileName)
                     End If
@@ -1732,6 +1732,8 @@ Public Class MainForm
                 mdb_file_name = myFileName
                 ConString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & myFileName
             End If
+            myWriter = My.Computer.FileSystem.OpenTextFileWriter( _
+            SaveFileDialog1.FileName, False)
             Try
                 myWriter.WriteLine("DrugBookMaker")
                 no = clmnm.Length

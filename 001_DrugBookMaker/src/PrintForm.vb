@@ -16,11 +16,12 @@ Public Class PrintForm
 
     Private Sub PrintForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim i As Integer
-        ' Only RadioButton2 and RadioButton3 are set here. When a stored flag is False, neither
-        ' option in its group is checked, and the print code, which tests RadioButton1 and
-        ' RadioButton3, then takes drug pages and the typed range.
+        ' A stored flag that is False checks the other option of its group: the index and the
+        ' typed range.
         RadioButton2.Checked = print_yakuzai
+        RadioButton1.Checked = Not print_yakuzai
         RadioButton3.Checked = print_all
+        RadioButton4.Checked = Not print_all
         ComboBox1.Items.Clear()
         For i = 0 To PaperSize.Length - 1
             ComboBox1.Items.Add(PaperSize(i))
@@ -101,7 +102,8 @@ Public Class PrintForm
         End If
 
         '開始終了の範囲を設定
-        If sp = ep Then
+        ' A single page in a two-up (landscape) mode still takes the alignment below.
+        If sp = ep And Not PrintDocument1.DefaultPageSettings.Landscape Then
             current_page = sp
             end_page = ep
             ad = 1
@@ -403,6 +405,7 @@ Public Class PrintForm
                 rc.Height = d.Rows(i).Item("H") * ss
                 e.Graphics.DrawString(d.Rows(i).Item("S"), wfont, Brushes.Black, rc)
             End If
+            wfont.Dispose()
         Next
         'ページ番号印刷
         '基本設定
@@ -431,6 +434,7 @@ Public Class PrintForm
         ' page_x and page_y are in mm and get the same conversion as the shift, whereas the stored
         ' item coordinates are only scaled.
         e.Graphics.DrawString(page_str1 & p & page_str2, wfont, Brushes.Black, (page_x / 25.4 * 100 * ss) + xp * ss + yp, (page_y / 25.4 * 100 * ss))
+        wfont.Dispose()
 
         'ヘッダー印刷
         '基本設定
@@ -457,6 +461,7 @@ Public Class PrintForm
         End If
         wfont = New Font(font_name, font_size, font_style)
         e.Graphics.DrawString(head_str1 & head_str2, wfont, Brushes.Black, (head_x / 25.4 * 100 * ss) + xp * ss + yp, (head_y / 25.4 * 100 * ss))
+        wfont.Dispose()
     End Sub
 
     Private Sub PrintIndex1Page(ByVal p As Integer, ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByVal xp As Integer)
@@ -521,6 +526,7 @@ Public Class PrintForm
             rc.Height = d.Rows(i).Item("H") * ss
             wfont = New Font(font_name, font_size, font_style)
             e.Graphics.DrawString(d.Rows(i).Item("S"), wfont, Brushes.Black, rc)
+            wfont.Dispose()
         Next
 
     End Sub

@@ -73,8 +73,13 @@ Public Class DatabaseTests
         Using f = OpenMain(NewFolder(), Drugs(30))
             f.Button5.PerformClick()
             f.Button13.PerformClick()
+            ' Stored choices of the index and a typed range show checked.
+            print_yakuzai = False
+            print_all = False
             Using p As New PrintForm
                 p.Show()
+                Assert.True(p.RadioButton1.Checked)
+                Assert.True(p.RadioButton4.Checked)
                 Dim last = Query("SELECT MAX(P) FROM PrintTable").Rows(0)(0)
                 Assert.Equal("1～" & last, p.TextBox4.Text)
                 Assert.Equal("1～3", p.TextBox3.Text)
@@ -134,12 +139,17 @@ Public Class DatabaseTests
     <InlineData("２つ折り", "降順", "8|5 6|7 4|1 2|3")>
     <InlineData("２つ折り表", "昇順", "2|3 6|7")>
     <InlineData("２つ折り裏", "昇順", "4|1 8|5")>
-    Sub SheetsCarryTheirPagesInPrintOrder(ByVal houhou As String, ByVal order As String, ByVal expected As String)
+    <InlineData("２つ折り", "昇順", "6|7 8|5", 6)>
+    <InlineData("袋とじ", "昇順", "3|4", 4)>
+    Sub SheetsCarryTheirPagesInPrintOrder(ByVal houhou As String, ByVal order As String, ByVal expected As String, Optional ByVal page As Integer = 0)
         Using f = MarkedPages(8)
             Using p As New PrintForm
                 p.Show()
                 p.RadioButton2.Checked = True
-                p.RadioButton3.Checked = True
+                p.RadioButton3.Checked = page = 0
+                p.RadioButton4.Checked = page > 0
+                p.TextBox1.Text = page
+                p.TextBox2.Text = page
                 p.ComboBox1.Text = "A4"
                 p.ComboBox2.Text = houhou
                 p.ComboBox3.Text = order

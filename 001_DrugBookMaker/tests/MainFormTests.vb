@@ -52,6 +52,21 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
+    Sub AFirstRecordAfterABlankLineOrOverTwoLinesSetsTheColumns()
+        Dim quoted = CType(HeaderLine.Clone(), String())
+        quoted(1) = """販売" & vbCrLf & "名"""
+        For Each rows In {New List(Of String()) From {New String() {""}, HeaderLine}, New List(Of String()) From {quoted}}
+            rows.AddRange(Drugs(3))
+            Using f = OpenMain(WriteList(NewFolder(), ",", rows))
+                Dim sdt As DataTable = f.DataGridView1.DataSource
+                Assert.Equal(18, sdt.Columns.Count)
+                Assert.Equal(4, sdt.Rows.Count)
+                Assert.Equal("薬剤2", sdt.Rows(3)(1))
+            End Using
+        Next
+    End Sub
+
+    <Fact>
     Sub StopEndsALongRead()
         Using f = OpenMain(WriteList(NewFolder(), ",", Drugs(3000)))
             Dim t As New Timer With {.Interval = 1}
@@ -89,6 +104,10 @@ Public Class MainFormTests
         Dim dir = NewFolder()
         Using f = OpenMain(dir, Drugs(4))
             f.Button5.PerformClick()
+            ' Saving under the database's own name keeps the database.
+            AnswerFile(f.SaveFileDialog1, Path.Combine(dir, "printdata.txt"))
+            f.Button8.PerformClick()
+            Assert.True(IO.File.Exists(Path.Combine(dir, "printdata.mdb")))
             clmx(1) = 7
             clmkh2(3) = "後"
             page_fs = 10.5
@@ -137,6 +156,13 @@ Public Class MainFormTests
             Dim index = Query("SELECT * FROM IndexTable")
             Assert.Equal(30, index.Rows.Count)
             Assert.Single(index.Select("CD = '11000000F1' AND DN = '薬剤1' AND AN = '先発1' AND ANK = 'セン1' AND C1 = '分類0'"))
+        End Using
+        ' A record shorter than the header leaves its missing cells empty.
+        Dim rows = Drugs(3)
+        rows.Add(New String() {"12000000F0"})
+        Using f = OpenMain(NewFolder(), rows)
+            f.Button5.PerformClick()
+            Assert.Equal(4, Query("SELECT * FROM IndexTable").Rows.Count)
         End Using
     End Sub
 End Class

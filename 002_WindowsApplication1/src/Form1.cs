@@ -150,10 +150,10 @@ namespace WindowsApplication1
 					while (!parser.EndOfData)
 					{
 						string[] fields = parser.ReadFields();
-						// Columns are made once, when the first record has been read (LineNumber
-						// is then 2). Their count is the field count of that first record, so it
-						// fixes the width of the whole table.
-						if (parser.LineNumber == 2L)
+						// Columns are made once, when the first record has been read. Their count
+						// is the field count of that first record, so it fixes the width of the
+						// whole table.
+						if (((DataTable)(sw == 1 ? this.sdt : this.d3dt)).Columns.Count == 0)
 						{
 							int num = Information.UBound(fields, 1);
 							int i = 0;

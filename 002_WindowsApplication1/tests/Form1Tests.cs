@@ -125,6 +125,11 @@ namespace WindowsApplication1
 			Assert.Equal(32, form.ComboBox1.Items.Count);
 			Assert.Equal("C31", form.ComboBox1.Items[31]);
 			Assert.Equal("C31", form.ComboBox1.Text);
+
+			// A blank first line is skipped, and the first record still sets the columns.
+			ReadMaster(new[] { new[] { "" } }.Concat(Masters));
+			Assert.Equal(Masters.Length, Shown.Rows.Count);
+			Assert.Equal(32, form.ComboBox1.Items.Count);
 		}
 
 		[Fact]
