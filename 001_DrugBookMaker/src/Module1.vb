@@ -297,9 +297,6 @@ Module Module1
         temp(134) = ""
         temp(135) = ""
         temp(136) = "剤形"
-        ' Page-number block: two flags, x, y, width, height, font, size, bold, italic, underline,
-        ' prefix and suffix. Once loaded these replace the field initializers, e.g. page_x becomes
-        ' 95 instead of 100.
         temp(137) = "False"
         temp(138) = "True"
         temp(139) = "False"
@@ -313,7 +310,6 @@ Module Module1
         temp(147) = "False"
         temp(148) = "False"
         temp(149) = ""
-        ' Header block, with the same 13-value layout as the page-number block.
         temp(150) = ""
         temp(151) = "規制区分"
         temp(152) = "False"
@@ -327,9 +323,6 @@ Module Module1
         temp(160) = "0"
         temp(161) = "False"
         temp(162) = "False"
-        ' page_tp and page_bm, then seven column positions read as code, name, category1,
-        ' category2, advance, namek, advancek, then nagashikomi. With these defaults 1, 4 and 16
-        ' line up with the 販売名, 第三薬効分類 and 先発 blocks counted from 0.
         temp(163) = "False"
         temp(164) = ""
         temp(165) = ""
@@ -340,7 +333,6 @@ Module Module1
         temp(170) = "11"
         temp(171) = "0"
         temp(172) = "0"
-        ' Print block: yakuzai, all, start, end, paper size, houhou, asc and the two page shifts.
         temp(173) = "0"
         temp(174) = ""
         temp(175) = "0"
@@ -350,15 +342,10 @@ Module Module1
         temp(179) = ""
         temp(180) = ""
         temp(181) = "禁忌"
-        ' Import block: file name, whether the first line holds names, and the delimiter name.
         temp(182) = "True"
         temp(183) = "False"
         temp(184) = "True"
-        ' index_ul, then one 12-value block per serstr label in serstr order: flag, x, y, width,
-        ' height, font, size, bold, italic, underline, text before and text after.
         temp(185) = "45"
-        ' This first index block belongs to "ページ"; its texts "索引- " and " -" go before and after
-        ' the page number.
         temp(186) = "80"
         temp(187) = "140"
         temp(188) = "20"
@@ -444,6 +431,9 @@ Module Module1
         temp(268) = "False"
         temp(269) = ""
         temp(270) = ""
+        ' Page-number block: two flags, x, y, width, height, font, size, bold, italic, underline,
+        ' prefix and suffix. Once loaded these replace the field initializers, e.g. page_x becomes
+        ' 95 instead of 100.
         temp(271) = "True"
         temp(272) = "False"
         temp(273) = "95"
@@ -457,6 +447,7 @@ Module Module1
         temp(281) = "False"
         temp(282) = "- "
         temp(283) = " -"
+        ' Header block, with the same 13-value layout as the page-number block.
         temp(284) = "True"
         temp(285) = "False"
         temp(286) = "95"
@@ -470,6 +461,9 @@ Module Module1
         temp(294) = "False"
         temp(295) = "薬剤詳細ページ"
         temp(296) = ""
+        ' page_tp and page_bm, then seven column positions read as code, name, category1,
+        ' category2, advance, namek, advancek, then nagashikomi. With these defaults 1, 4 and 16
+        ' line up with the 販売名, 第三薬効分類 and 先発 blocks counted from 0.
         temp(297) = "5"
         temp(298) = "275"
         temp(299) = "0"
@@ -480,6 +474,7 @@ Module Module1
         temp(304) = "2"
         temp(305) = "17"
         temp(306) = "する"
+        ' Print block: yakuzai, all, start, end, paper size, houhou, asc and the two page shifts.
         temp(307) = "True"
         temp(308) = "True"
         temp(309) = "1"
@@ -489,10 +484,15 @@ Module Module1
         temp(313) = "True"
         temp(314) = "14"
         temp(315) = "0"
+        ' Import block: file name, whether the first line holds names, and the delimiter name.
         temp(316) = "C:\mylist_n\vb\後発薬辞書\DrugBookMaker\採用070608m.txt"
         temp(317) = "True"
         temp(318) = "カンマ"
+        ' index_ul, then one 12-value block per serstr label in serstr order: flag, x, y, width,
+        ' height, font, size, bold, italic, underline, text before and text after.
         temp(319) = "True"
+        ' This first index block belongs to "ページ"; its texts "索引- " and " -" go before and after
+        ' the page number.
         temp(320) = "True"
         temp(321) = "85"
         temp(322) = "275"
