@@ -250,17 +250,13 @@ Public Class MainForm
         Dim fs As Single
         Dim fst As FontStyle
 
-        Dim i As Integer
         Dim psize As Printing.PaperSize
         Dim paker As Printing.PaperKind
-        Dim pprok As Boolean
 
         paker = Printing.PaperKind.A4
-        pprok = False
         For Each psize In PrintDocument2.PrinterSettings.PaperSizes
             If psize.Kind = paker Then
                 PrintDocument2.DefaultPageSettings.PaperSize = psize
-                pprok = True
             End If
         Next
         PrintDocument2.DefaultPageSettings.Landscape = False
@@ -377,7 +373,6 @@ Public Class MainForm
                         ByVal H As Integer, ByVal F As Font, ByVal S As String, ByVal ck As Boolean) As Single
         '文字列データの改行定数
         Dim s2 As String
-        Dim s3 As String
         Dim the_h As Single
         Dim c_h As Single
         Dim hy As Single
@@ -450,8 +445,6 @@ Public Class MainForm
     ''' </summary>
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         '薬剤情報印刷データ作成
-        Dim basy As Integer
-        Dim i As Integer
 
         If TextBox1.Text = "" Then
             Exit Sub
@@ -494,13 +487,7 @@ Public Class MainForm
             'Actxを使ったMDB作成
             Dim catalog As ADOX.Catalog
             Dim table As ADOX.Table
-            Dim strConnection As String
             Dim strTableName As String
-
-            strConnection = _
-                "Provider=Microsoft.Jet.OLEDB.4.0;" & _
-                "Data Source=" & mdb_file_name & ";" & _
-                "Jet OLEDB:Engine Type=5;"
 
             Try
                 'Catalogオブジェクトのインスタンス生成
@@ -858,7 +845,6 @@ Public Class MainForm
         cn = New OleDbConnection
         cm = New OleDbCommand
         Try
-            cn = New OleDbConnection
             cn.ConnectionString = ConString
             cm.Connection = cn
             cn.Open()
@@ -928,7 +914,6 @@ Public Class MainForm
         cn = New OleDbConnection
         cm = New OleDbCommand
         Try
-            cn = New OleDbConnection
             cn.ConnectionString = ConString
             cm.Connection = cn
             cn.Open()
@@ -1844,7 +1829,6 @@ Public Class MainForm
     Private Sub Button11_Click(ByVal sender As System.Object, _
     ByVal e As System.EventArgs) _
     Handles Button11.Click
-        Dim i As Integer
         'インデックスプレビュー２印刷関連設定 
         PrePrint()
         select_print_data = "I2"
@@ -1870,16 +1854,13 @@ Public Class MainForm
     ''' </summary>
     Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button13.Click
         'インデックス計算
-        Dim ss As String
         Dim cn As New OleDbConnection
         Dim cm As New OleDbCommand
         Dim it As DataTable
         Dim utok As Boolean
-        Dim fn() As Font
         Dim i As Integer
         Dim kcr As Integer
         Dim rh As Integer
-        Dim rect() As RectangleF
         Dim sx As String
         Dim s As String
         Dim curp As Integer
@@ -1903,8 +1884,6 @@ Public Class MainForm
                 cn.Close()
             End If
         End Try
-        ReDim fn(15)
-        ReDim rect(15)
         ToolStripStatusLabel1.Text = "計算中"
         tyuudan = False
         SetButtonEnabled(False)
@@ -2130,7 +2109,6 @@ Public Class MainForm
         cn = New OleDbConnection
         cm = New OleDbCommand
         Try
-            cn = New OleDbConnection
             cn.ConnectionString = ConString
             cm.Connection = cn
             cn.Open()

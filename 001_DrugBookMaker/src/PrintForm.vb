@@ -63,7 +63,6 @@ Public Class PrintForm
     Private Sub PrePrint()
         Dim p As System.Drawing.Printing.PaperSize
         Dim pp As System.Drawing.Printing.PaperKind
-        Dim ps As Boolean
 
         '用紙サイズチェック
         pp = Printing.PaperKind.A4
@@ -73,13 +72,11 @@ Public Class PrintForm
         If ComboBox1.Text = "A5" Then pp = Printing.PaperKind.A5
         If ComboBox1.Text = "B4" Then pp = Printing.PaperKind.B4
         If ComboBox1.Text = "B5" Then pp = Printing.PaperKind.B5
-        ps = False
         ' The loop keeps the last printer paper size of the chosen kind. If none matches, the page
         ' keeps its previous paper size, while GetSS still scales for the name in ComboBox1.
         For Each p In PrintDocument1.PrinterSettings.PaperSizes
             If p.Kind = pp Then
                 PrintDocument1.DefaultPageSettings.PaperSize = p
-                ps = True
             End If
         Next p
 
