@@ -411,7 +411,7 @@ Public Class MainForm
                 End If
                 ' MeasureString works in screen pixels. Dividing by DpiX and multiplying by 100
                 ' gives hundredths of an inch, so 192 pixels at 96 DPI is 200.
-                gr_w = gr.MeasureString(s4, F).Width / gr.DpiX.ToString * 100
+                gr_w = gr.MeasureString(s4, F).Width / gr.DpiX * 100
                 If gr_w > W Then
                     If kiso.Contains(S(i)) Or s4.Length = 1 Then
                         s2 = s4
@@ -597,7 +597,7 @@ Public Class MainForm
     ''' </summary>
     Private Sub Preview_Keisan(ByVal PorV As Char)
         Dim sid As String
-        Dim page_h As Integer
+        Dim block_h As Integer
         Dim sid_old As String
         Dim find As Boolean
         Dim si As String
@@ -689,31 +689,31 @@ Public Class MainForm
                 End If
                 sid_old = sid
             End If
-            page_h = GetBlockHeight(i, print_by)
+            block_h = GetBlockHeight(i, print_by)
             ' The record no longer fits above the bottom margin. by becomes the length carried
             ' onto the following pages. It is the part below print_bm when the mode lets a record
             ' run on across this break, or the whole block height when the record moves to the
             ' next page intact. Example: print_tp 79, print_bm 1102 (so print_ht 1023), print_by
-            ' 1000 and page_h 200. Running on gives by 98, the next page, and print_by 177. Moving
+            ' 1000 and block_h 200. Running on gives by 98, the next page, and print_by 177. Moving
             ' intact gives by 200 and print_by 279.
-            If print_by + page_h > print_bm Then
+            If print_by + block_h > print_bm Then
                 CopyPrinData(True, PorV, print_by)
-                print_by = print_by + page_h
+                print_by = print_by + block_h
                 '幅印刷するかチェック
                 If nagashikomi = "偶→奇のみする" Then
                     If print_page Mod 2 = 0 Then
                         by = print_by - print_bm
                     Else
-                        by = page_h
+                        by = block_h
                     End If
                 ElseIf nagashikomi = "奇→偶のみする" Then
                     If print_page Mod 2 = 0 Then
-                        by = page_h
+                        by = block_h
                     Else
                         by = print_by - print_bm
                     End If
                 ElseIf nagashikomi = "しない" Then
-                    by = page_h
+                    by = block_h
                 Else
                     by = print_by - print_bm
                 End If
@@ -730,7 +730,7 @@ Public Class MainForm
             Else
                 CopyPrinData(False, PorV, print_by)
 
-                print_by = print_by + page_h
+                print_by = print_by + block_h
             End If
 
             Application.DoEvents()
@@ -2099,7 +2099,7 @@ Public Class MainForm
         ss = String.Concat(ss, indfb(i).ToString, ", ")
         ss = String.Concat(ss, indfi(i).ToString, ", ")
         If ffu = True Then
-            ss = String.Concat(ss, CBool(True).ToString, ", ")
+            ss = String.Concat(ss, True.ToString, ", ")
         Else
             ss = String.Concat(ss, indfu(i).ToString, ", ")
         End If
