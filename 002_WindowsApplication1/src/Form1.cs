@@ -18,7 +18,7 @@ namespace WindowsApplication1
 		/// </summary>
 		public Form1()
 		{
-			Load += new EventHandler(Form1_Load);
+			Load += Form1_Load;
 			// The tables are created before InitializeComponent so that they already exist when
 			// any handler first reaches them.
 			sdt = new DataTable();
@@ -53,13 +53,13 @@ namespace WindowsApplication1
 
 		private string c2_kouhatu;
 
-		private object sdt;
+		private DataTable sdt;
 
-		private object ddt;
+		private DataTable ddt;
 
-		private object d2dt;
+		private DataTable d2dt;
 
-		private object d3dt;
+		private DataTable d3dt;
 
 		private void Button1_Click(object sender, EventArgs e)
 		{
@@ -80,14 +80,14 @@ namespace WindowsApplication1
 				int index = 0;
 				// The selectable columns C0 through C(n-1) match the names readCSV gave to each
 				// field, so the combo boxes address the same columns.
-				int num = Conversions.ToInteger(Operators.SubtractObject(NewLateBinding.LateGet(NewLateBinding.LateGet(this.sdt, null, "Columns", new object[0], null, null, null), null, "count", new object[0], null, null, null), 1));
+				int num = this.sdt.Columns.Count - 1;
 				for (int i = index; i <= num; i = checked(i + 1))
 				{
-					this.ComboBox1.Items.Add("C" + Conversions.ToString(i));
-					this.ComboBox2.Items.Add("C" + Conversions.ToString(i));
-					this.ComboBox3.Items.Add("C" + Conversions.ToString(i));
-					this.ComboBox4.Items.Add("C" + Conversions.ToString(i));
-					this.ComboBox9.Items.Add("C" + Conversions.ToString(i));
+					this.ComboBox1.Items.Add("C" + i);
+					this.ComboBox2.Items.Add("C" + i);
+					this.ComboBox3.Items.Add("C" + i);
+					this.ComboBox4.Items.Add("C" + i);
+					this.ComboBox9.Items.Add("C" + i);
 				}
 				// These default column positions only make sense for one particular master file
 				// layout. With a narrower file, the indexer in check_non_generic throws and that
@@ -109,10 +109,10 @@ namespace WindowsApplication1
 			string delim;
 			if (sw == 1)
 			{
-				NewLateBinding.LateCall(this.sdt, null, "clear", new object[0], null, null, null, true);
-				NewLateBinding.LateCall(NewLateBinding.LateGet(this.sdt, null, "Columns", new object[0], null, null, null), null, "clear", new object[0], null, null, null, true);
+				this.sdt.Clear();
+				this.sdt.Columns.Clear();
 				path = this.filename1;
-				if (Operators.CompareString(this.ComboBox7.Text, "タブ", false) == 0)
+				if (this.ComboBox7.Text == "タブ")
 				{
 					delim = "\t";
 				}
@@ -127,10 +127,10 @@ namespace WindowsApplication1
 				{
 					return;
 				}
-				NewLateBinding.LateCall(this.d3dt, null, "clear", new object[0], null, null, null, true);
-				NewLateBinding.LateCall(NewLateBinding.LateGet(this.d3dt, null, "Columns", new object[0], null, null, null), null, "clear", new object[0], null, null, null, true);
+				this.d3dt.Clear();
+				this.d3dt.Columns.Clear();
 				path = this.filename2;
-				if (Operators.CompareString(this.ComboBox8.Text, "タブ", false) == 0)
+				if (this.ComboBox8.Text == "タブ")
 				{
 					delim = "\t";
 				}
@@ -153,57 +153,45 @@ namespace WindowsApplication1
 						// Columns are made once, when the first record has been read. Their count
 						// is the field count of that first record, so it fixes the width of the
 						// whole table.
-						if (((DataTable)(sw == 1 ? this.sdt : this.d3dt)).Columns.Count == 0)
+						if ((sw == 1 ? this.sdt : this.d3dt).Columns.Count == 0)
 						{
-							int num = Information.UBound(fields, 1);
+							int num = fields.Length - 1;
 							int i = 0;
 							while (i <= num)
 							{
 								if (sw == 1)
 								{
-									NewLateBinding.LateCall(NewLateBinding.LateGet(this.sdt, null, "Columns", new object[0], null, null, null), null, "Add", new object[]
-									{
-										"C" + Conversions.ToString(i)
-									}, null, null, null, true);
+									this.sdt.Columns.Add("C" + i);
 								}
 								else
 								{
-									NewLateBinding.LateCall(NewLateBinding.LateGet(this.d3dt, null, "Columns", new object[0], null, null, null), null, "Add", new object[]
-									{
-										"C" + Conversions.ToString(i)
-									}, null, null, null, true);
+									this.d3dt.Columns.Add("C" + i);
 								}
 								i = checked(i + 1);
 							}
 						}
 						if (sw == 1)
 						{
-							int count = Conversions.ToInteger(NewLateBinding.LateGet(NewLateBinding.LateGet(this.sdt, null, "columns", new object[0], null, null, null), null, "count", new object[0], null, null, null));
+							int count = this.sdt.Columns.Count;
 							// Records wider than the first record are cut down to the column count
 							// so Rows.Add does not fail. Shorter records are added as they are,
 							// and their missing cells stay empty.
 							if (fields.Length > count)
 							{
-								fields = (string[])Utils.CopyArray(fields, new string[count]);
+								Array.Resize(ref fields, count);
 							}
-							NewLateBinding.LateCall(NewLateBinding.LateGet(this.sdt, null, "Rows", new object[0], null, null, null), null, "Add", new object[]
-							{
-								fields
-							}, null, null, null, true);
+							this.sdt.Rows.Add(fields);
 						}
 						else
 						{
-							int count = Conversions.ToInteger(NewLateBinding.LateGet(NewLateBinding.LateGet(this.d3dt, null, "columns", new object[0], null, null, null), null, "count", new object[0], null, null, null));
+							int count = this.d3dt.Columns.Count;
 							if (fields.Length > count)
 							{
-								fields = (string[])Utils.CopyArray(fields, new string[count]);
+								Array.Resize(ref fields, count);
 							}
-							NewLateBinding.LateCall(NewLateBinding.LateGet(this.d3dt, null, "Rows", new object[0], null, null, null), null, "Add", new object[]
-							{
-								fields
-							}, null, null, null, true);
+							this.d3dt.Rows.Add(fields);
 						}
-						this.ToolStripStatusLabel2.Text = Conversions.ToString(parser.LineNumber);
+						this.ToolStripStatusLabel2.Text = parser.LineNumber.ToString();
 						// DoEvents keeps the form responsive during the read so that the 中断 button
 						// can set tyuudan. The loop stops after the current record, and the rows
 						// read so far stay in the table.
@@ -289,30 +277,21 @@ namespace WindowsApplication1
 		{
 			string[] array = new string[3];
 			this.ToolStripStatusLabel1.Text = "収集中";
-			NewLateBinding.LateCall(this.ddt, null, "clear", new object[0], null, null, null, true);
-			NewLateBinding.LateCall(NewLateBinding.LateGet(this.ddt, null, "Columns", new object[0], null, null, null), null, "clear", new object[0], null, null, null, true);
-			NewLateBinding.LateCall(NewLateBinding.LateGet(this.ddt, null, "Columns", new object[0], null, null, null), null, "Add", new object[]
-			{
-				"薬価基準コード"
-			}, null, null, null, true);
-			NewLateBinding.LateCall(NewLateBinding.LateGet(this.ddt, null, "Columns", new object[0], null, null, null), null, "Add", new object[]
-			{
-				"漢字名称"
-			}, null, null, null, true);
-			NewLateBinding.LateCall(NewLateBinding.LateGet(this.ddt, null, "Columns", new object[0], null, null, null), null, "Add", new object[]
-			{
-				"カナ名称"
-			}, null, null, null, true);
+			this.ddt.Clear();
+			this.ddt.Columns.Clear();
+			this.ddt.Columns.Add("薬価基準コード");
+			this.ddt.Columns.Add("漢字名称");
+			this.ddt.Columns.Add("カナ名称");
 			this.tyuudan = false;
 			try
 			{
-				int num = Conversions.ToInteger(Operators.SubtractObject(NewLateBinding.LateGet(NewLateBinding.LateGet(this.sdt, null, "rows", new object[0], null, null, null), null, "count", new object[0], null, null, null), 1));
+				int num = this.sdt.Rows.Count - 1;
 				int index = 0;
 				while (index <= num)
 				{
-					object row = NewLateBinding.LateGet(this.sdt, null, "Rows", new object[] { index }, null, null, null);
-					object kouhatu = NewLateBinding.LateGet(row, null, "item", new object[] { this.c_kouhatu }, null, null, null);
-					object code = NewLateBinding.LateGet(row, null, "item", new object[] { this.c_code }, null, null, null);
+					DataRow row = this.sdt.Rows[index];
+					object kouhatu = row[this.c_kouhatu];
+					object code = row[this.c_code];
 					// A row is counted as brand-name when its generic column differs from the
 					// marker text. An empty marker therefore treats every row with any value as
 					// brand-name.
@@ -322,27 +301,24 @@ namespace WindowsApplication1
 						// products that share that prefix fall into one entry. For example,
 						// 123456789A01 and 123456789B02 share the prefix 123456789.
 						string filter = "薬価基準コード like '" + EscapeLikeValue(Strings.Left(Conversions.ToString(code), 9)) + "%'";
-						DataRow[] source = (DataRow[])NewLateBinding.LateGet(this.ddt, null, "Select", new object[] { filter }, null, null, null);
+						DataRow[] source = this.ddt.Select(filter);
 						if (source.Length > 0)
 						{
 							// When a later brand-name drug shares the 9-character prefix, its
 							// names are joined onto the existing entry with a full-width period,
 							// giving for example NameA．NameB. This uses the first match only.
-							source[0]["漢字名称"] = Operators.ConcatenateObject(Operators.ConcatenateObject(source[0]["漢字名称"], "．"), NewLateBinding.LateGet(row, null, "item", new object[] { this.c_name }, null, null, null));
-							source[0]["カナ名称"] = Operators.ConcatenateObject(Operators.ConcatenateObject(source[0]["カナ名称"], "．"), NewLateBinding.LateGet(row, null, "item", new object[] { this.c_namek }, null, null, null));
+							source[0]["漢字名称"] = Operators.ConcatenateObject(Operators.ConcatenateObject(source[0]["漢字名称"], "．"), row[this.c_name]);
+							source[0]["カナ名称"] = Operators.ConcatenateObject(Operators.ConcatenateObject(source[0]["カナ名称"], "．"), row[this.c_namek]);
 						}
 						else
 						{
 							array[0] = Conversions.ToString(code);
-							array[1] = Conversions.ToString(NewLateBinding.LateGet(row, null, "item", new object[] { this.c_name }, null, null, null));
-							array[2] = Conversions.ToString(NewLateBinding.LateGet(row, null, "item", new object[] { this.c_namek }, null, null, null));
-							NewLateBinding.LateCall(NewLateBinding.LateGet(this.ddt, null, "Rows", new object[0], null, null, null), null, "Add", new object[]
-							{
-								array
-							}, null, null, null, true);
+							array[1] = Conversions.ToString(row[this.c_name]);
+							array[2] = Conversions.ToString(row[this.c_namek]);
+							this.ddt.Rows.Add(array);
 						}
 					}
-					this.ToolStripStatusLabel2.Text = Conversions.ToString(index);
+					this.ToolStripStatusLabel2.Text = index.ToString();
 					Application.DoEvents();
 					if (this.tyuudan)
 					{
@@ -384,50 +360,29 @@ namespace WindowsApplication1
 			// so overwriting the array on the next pass does not change rows already added.
 			string[] array = new string[7];
 			this.ToolStripStatusLabel1.Text = "作成中";
-			NewLateBinding.LateCall(this.d2dt, null, "clear", new object[0], null, null, null, true);
-			NewLateBinding.LateCall(NewLateBinding.LateGet(this.d2dt, null, "Columns", new object[0], null, null, null), null, "clear", new object[0], null, null, null, true);
-			NewLateBinding.LateCall(NewLateBinding.LateGet(this.d2dt, null, "Columns", new object[0], null, null, null), null, "Add", new object[]
-			{
-				"漢字名称"
-			}, null, null, null, true);
-			NewLateBinding.LateCall(NewLateBinding.LateGet(this.d2dt, null, "Columns", new object[0], null, null, null), null, "Add", new object[]
-			{
-				"カナ名称"
-			}, null, null, null, true);
-			NewLateBinding.LateCall(NewLateBinding.LateGet(this.d2dt, null, "Columns", new object[0], null, null, null), null, "Add", new object[]
-			{
-				"後発"
-			}, null, null, null, true);
-			NewLateBinding.LateCall(NewLateBinding.LateGet(this.d2dt, null, "Columns", new object[0], null, null, null), null, "Add", new object[]
-			{
-				"先発薬名"
-			}, null, null, null, true);
-			NewLateBinding.LateCall(NewLateBinding.LateGet(this.d2dt, null, "Columns", new object[0], null, null, null), null, "Add", new object[]
-			{
-				"先発薬名カナ"
-			}, null, null, null, true);
-			NewLateBinding.LateCall(NewLateBinding.LateGet(this.d2dt, null, "Columns", new object[0], null, null, null), null, "Add", new object[]
-			{
-				"医薬品コード"
-			}, null, null, null, true);
-			NewLateBinding.LateCall(NewLateBinding.LateGet(this.d2dt, null, "Columns", new object[0], null, null, null), null, "Add", new object[]
-			{
-				"薬価基準コード"
-			}, null, null, null, true);
+			this.d2dt.Clear();
+			this.d2dt.Columns.Clear();
+			this.d2dt.Columns.Add("漢字名称");
+			this.d2dt.Columns.Add("カナ名称");
+			this.d2dt.Columns.Add("後発");
+			this.d2dt.Columns.Add("先発薬名");
+			this.d2dt.Columns.Add("先発薬名カナ");
+			this.d2dt.Columns.Add("医薬品コード");
+			this.d2dt.Columns.Add("薬価基準コード");
 			this.tyuudan = false;
 			try
 			{
-				int num = Conversions.ToInteger(Operators.SubtractObject(NewLateBinding.LateGet(NewLateBinding.LateGet(this.sdt, null, "rows", new object[0], null, null, null), null, "count", new object[0], null, null, null), 1));
+				int num = this.sdt.Rows.Count - 1;
 				int index = 0;
 				while (index <= num)
 				{
-					object row = NewLateBinding.LateGet(this.sdt, null, "Rows", new object[] { index }, null, null, null);
-					object code = NewLateBinding.LateGet(row, null, "item", new object[] { this.c_code }, null, null, null);
+					DataRow row = this.sdt.Rows[index];
+					object code = row[this.c_code];
 					string filter = "薬価基準コード like '" + EscapeLikeValue(Strings.Left(Conversions.ToString(code), 9)) + "%'";
-					DataRow[] source = (DataRow[])NewLateBinding.LateGet(this.ddt, null, "Select", new object[] { filter }, null, null, null);
-					array[0] = Conversions.ToString(NewLateBinding.LateGet(row, null, "item", new object[] { this.c_name }, null, null, null));
-					array[1] = Conversions.ToString(NewLateBinding.LateGet(row, null, "item", new object[] { this.c_namek }, null, null, null));
-					object drc = NewLateBinding.LateGet(row, null, "item", new object[] { this.c_kouhatu }, null, null, null);
+					DataRow[] source = this.ddt.Select(filter);
+					array[0] = Conversions.ToString(row[this.c_name]);
+					array[1] = Conversions.ToString(row[this.c_namek]);
+					object drc = row[this.c_kouhatu];
 					if (Operators.ConditionalCompareObjectEqual(drc, this.t_kouhatu, false))
 					{
 						array[2] = "後発";
@@ -446,13 +401,10 @@ namespace WindowsApplication1
 						array[3] = "";
 						array[4] = "";
 					}
-					array[5] = Conversions.ToString(NewLateBinding.LateGet(row, null, "item", new object[] { this.c_rcode }, null, null, null));
-					array[6] = Conversions.ToString(NewLateBinding.LateGet(row, null, "item", new object[] { this.c_code }, null, null, null));
-					NewLateBinding.LateCall(NewLateBinding.LateGet(this.d2dt, null, "Rows", new object[0], null, null, null), null, "Add", new object[]
-					{
-						array
-					}, null, null, null, true);
-					this.ToolStripStatusLabel2.Text = Conversions.ToString(index);
+					array[5] = Conversions.ToString(row[this.c_rcode]);
+					array[6] = Conversions.ToString(row[this.c_code]);
+					this.d2dt.Rows.Add(array);
+					this.ToolStripStatusLabel2.Text = index.ToString();
 					Application.DoEvents();
 					if (this.tyuudan)
 					{
@@ -491,13 +443,13 @@ namespace WindowsApplication1
 				this.ComboBox10.Items.Clear();
 				this.ComboBox11.Items.Clear();
 				int index = 0;
-				int num = Conversions.ToInteger(Operators.SubtractObject(NewLateBinding.LateGet(NewLateBinding.LateGet(this.d3dt, null, "Columns", new object[0], null, null, null), null, "count", new object[0], null, null, null), 1));
+				int num = this.d3dt.Columns.Count - 1;
 				for (int i = index; i <= num; i = checked(i + 1))
 				{
-					this.ComboBox5.Items.Add("C" + Conversions.ToString(i));
-					this.ComboBox6.Items.Add("C" + Conversions.ToString(i));
-					this.ComboBox10.Items.Add("C" + Conversions.ToString(i));
-					this.ComboBox11.Items.Add("C" + Conversions.ToString(i));
+					this.ComboBox5.Items.Add("C" + i);
+					this.ComboBox6.Items.Add("C" + i);
+					this.ComboBox10.Items.Add("C" + i);
+					this.ComboBox11.Items.Add("C" + i);
 				}
 				this.ComboBox6.Items.Add("追加");
 				this.ComboBox10.Items.Add("追加");
@@ -516,25 +468,19 @@ namespace WindowsApplication1
 			this.c2_name = this.ComboBox6.Text;
 			this.c2_namek = this.ComboBox10.Text;
 			this.c2_kouhatu = this.ComboBox11.Text;
-			if (Operators.CompareString(this.ComboBox6.Text, "追加", false) == 0)
+			if (this.ComboBox6.Text == "追加")
 			{
 				// The new column's name is worked out from the current count, so it matches the
 				// name that the next Add creates. With 10 columns, the name is C10. When both
 				// boxes choose 追加, the kanji column is made first (C10) and the kana column second
 				// (C11).
-				this.c2_name = Conversions.ToString(Operators.ConcatenateObject("C", NewLateBinding.LateGet(NewLateBinding.LateGet(this.d3dt, null, "Columns", new object[0], null, null, null), null, "count", new object[0], null, null, null)));
-				NewLateBinding.LateCall(NewLateBinding.LateGet(this.d3dt, null, "Columns", new object[0], null, null, null), null, "Add", new object[]
-				{
-					Operators.ConcatenateObject("C", NewLateBinding.LateGet(NewLateBinding.LateGet(this.d3dt, null, "Columns", new object[0], null, null, null), null, "count", new object[0], null, null, null))
-				}, null, null, null, true);
+				this.c2_name = "C" + this.d3dt.Columns.Count;
+				this.d3dt.Columns.Add("C" + this.d3dt.Columns.Count);
 			}
-			if (Operators.CompareString(this.ComboBox10.Text, "追加", false) == 0)
+			if (this.ComboBox10.Text == "追加")
 			{
-				this.c2_namek = Conversions.ToString(Operators.ConcatenateObject("C", NewLateBinding.LateGet(NewLateBinding.LateGet(this.d3dt, null, "Columns", new object[0], null, null, null), null, "count", new object[0], null, null, null)));
-				NewLateBinding.LateCall(NewLateBinding.LateGet(this.d3dt, null, "Columns", new object[0], null, null, null), null, "Add", new object[]
-				{
-					Operators.ConcatenateObject("C", NewLateBinding.LateGet(NewLateBinding.LateGet(this.d3dt, null, "Columns", new object[0], null, null, null), null, "count", new object[0], null, null, null))
-				}, null, null, null, true);
+				this.c2_namek = "C" + this.d3dt.Columns.Count;
+				this.d3dt.Columns.Add("C" + this.d3dt.Columns.Count);
 			}
 			this.make_generic_dic_2();
 			this.SetButtonEnabled(true);
@@ -551,20 +497,20 @@ namespace WindowsApplication1
 			bool flag;
 			try
 			{
-				int num = Conversions.ToInteger(Operators.SubtractObject(NewLateBinding.LateGet(NewLateBinding.LateGet(this.d3dt, null, "rows", new object[0], null, null, null), null, "count", new object[0], null, null, null), 1));
+				int num = this.d3dt.Rows.Count - 1;
 				int index = 0;
 				while (index <= num)
 				{
-					object row = NewLateBinding.LateGet(this.d3dt, null, "Rows", new object[] { index }, null, null, null);
-					object code = NewLateBinding.LateGet(row, null, "item", new object[] { this.c2_code }, null, null, null);
+					DataRow row = this.d3dt.Rows[index];
+					object code = row[this.c2_code];
 					string filter = "薬価基準コード like '" + EscapeLikeValue(Strings.Left(Conversions.ToString(code), 9)) + "%'";
 					// With "なし", every row with a match gets filled. When the box is unchecked,
 					// rows are also filled whatever their marker.
-					if (Operators.CompareString(this.c2_kouhatu, "なし", false) == 0)
+					if (this.c2_kouhatu == "なし")
 					{
 						flag = true;
 					}
-					else if (Conversions.ToBoolean(Operators.AndObject(this.CheckBox1.Checked, Operators.CompareObjectNotEqual(NewLateBinding.LateGet(row, null, "item", new object[] { this.c2_kouhatu }, null, null, null), this.TextBox4.Text, false))))
+					else if (Conversions.ToBoolean(Operators.AndObject(this.CheckBox1.Checked, Operators.CompareObjectNotEqual(row[this.c2_kouhatu], this.TextBox4.Text, false))))
 					{
 						flag = false;
 					}
@@ -572,36 +518,20 @@ namespace WindowsApplication1
 					{
 						flag = true;
 					}
-					DataRow[] source = (DataRow[])NewLateBinding.LateGet(this.ddt, null, "Select", new object[] { filter }, null, null, null);
+					DataRow[] source = this.ddt.Select(filter);
 					// The non-short-circuit & is used so both sides are always evaluated, which
 					// has no effect here because both are plain booleans.
 					if (source.Length > 0 & flag)
 					{
-						NewLateBinding.LateSetComplex(row, null, "item", new object[]
-						{
-							this.c2_name,
-							source[0]["漢字名称"]
-						}, null, null, false, true);
-						NewLateBinding.LateSetComplex(row, null, "item", new object[]
-						{
-							this.c2_namek,
-							source[0]["カナ名称"]
-						}, null, null, false, true);
+						row[this.c2_name] = source[0]["漢字名称"];
+						row[this.c2_namek] = source[0]["カナ名称"];
 					}
 					else
 					{
-						NewLateBinding.LateSetComplex(row, null, "item", new object[]
-						{
-							this.c2_name,
-							""
-						}, null, null, false, true);
-						NewLateBinding.LateSetComplex(row, null, "item", new object[]
-						{
-							this.c2_namek,
-							""
-						}, null, null, false, true);
+						row[this.c2_name] = "";
+						row[this.c2_namek] = "";
 					}
-					this.ToolStripStatusLabel2.Text = Conversions.ToString(index);
+					this.ToolStripStatusLabel2.Text = index.ToString();
 					Application.DoEvents();
 					if (this.tyuudan)
 					{
@@ -642,35 +572,28 @@ namespace WindowsApplication1
 				this.tyuudan = false;
 				try
 				{
-					// This uses the DataSource's Rows and Columns through late binding, so the
-					// bound object must be a DataTable. A table's Rows has no uncommitted new-row
+					// The bound object must be a DataTable. A table's Rows has no uncommitted new-row
 					// placeholder, so that row is never written.
-					int num = Conversions.ToInteger(Operators.SubtractObject(NewLateBinding.LateGet(NewLateBinding.LateGet(this.DataGridView1.DataSource, null, "Rows", new object[0], null, null, null), null, "Count", new object[0], null, null, null), 1));
+					DataTable table = (DataTable)this.DataGridView1.DataSource;
+					int num = table.Rows.Count - 1;
 					int index = 0;
 					while (index <= num)
 					{
 						string line = "";
-						int num2 = Conversions.ToInteger(Operators.SubtractObject(NewLateBinding.LateGet(NewLateBinding.LateGet(this.DataGridView1.DataSource, null, "Columns", new object[0], null, null, null), null, "count", new object[0], null, null, null), 1));
+						int num2 = table.Columns.Count - 1;
 						int index2 = 0;
 						while (index2 <= num2)
 						{
 							line = line + "\"";
-							object expression = Operators.ConcatenateObject(Operators.ConcatenateObject(line, NewLateBinding.LateGet(NewLateBinding.LateGet(this.DataGridView1.DataSource, null, "Rows", new object[]
-							{
-								index
-							}, null, null, null), null, "item", new object[]
-							{
-								index2
-							}, null, null, null)), "\"");
-							line = Conversions.ToString(expression);
-							if (Operators.ConditionalCompareObjectLess(index2, Operators.SubtractObject(NewLateBinding.LateGet(NewLateBinding.LateGet(this.DataGridView1.DataSource, null, "Columns", new object[0], null, null, null), null, "count", new object[0], null, null, null), 1), false))
+							line = Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject(line, table.Rows[index][index2]), "\""));
+							if (index2 < table.Columns.Count - 1)
 							{
 								line += ",";
 							}
 							index2 = checked(index2 + 1);
 						}
 						csv.WriteLine(line);
-						this.ToolStripStatusLabel2.Text = Conversions.ToString(index);
+						this.ToolStripStatusLabel2.Text = index.ToString();
 						Application.DoEvents();
 						if (this.tyuudan)
 						{
