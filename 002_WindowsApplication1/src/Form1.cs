@@ -77,11 +77,9 @@ namespace WindowsApplication1
 				this.ComboBox3.Items.Clear();
 				this.ComboBox4.Items.Clear();
 				this.ComboBox9.Items.Clear();
-				int index = 0;
 				// The selectable columns C0 through C(n-1) match the names readCSV gave to each
 				// field, so the combo boxes address the same columns.
-				int num = this.sdt.Columns.Count - 1;
-				for (int i = index; i <= num; i = checked(i + 1))
+				for (int i = 0; i < this.sdt.Columns.Count; i++)
 				{
 					this.ComboBox1.Items.Add("C" + i);
 					this.ComboBox2.Items.Add("C" + i);
@@ -141,8 +139,7 @@ namespace WindowsApplication1
 			}
 			try
 			{
-				var parser = new TextFieldParser(path, encoding);
-				using (parser)
+				using (var parser = new TextFieldParser(path, encoding))
 				{
 					parser.TextFieldType = FieldType.Delimited;
 					parser.SetDelimiters(delim);
@@ -155,9 +152,7 @@ namespace WindowsApplication1
 						// whole table.
 						if ((sw == 1 ? this.sdt : this.d3dt).Columns.Count == 0)
 						{
-							int num = fields.Length - 1;
-							int i = 0;
-							while (i <= num)
+							for (int i = 0; i < fields.Length; i++)
 							{
 								if (sw == 1)
 								{
@@ -167,7 +162,6 @@ namespace WindowsApplication1
 								{
 									this.d3dt.Columns.Add("C" + i);
 								}
-								i = checked(i + 1);
 							}
 						}
 						if (sw == 1)
@@ -275,7 +269,7 @@ namespace WindowsApplication1
 		/// </summary>
 		private void check_non_generic()
 		{
-			string[] array = new string[3];
+			string[] values = new string[3];
 			this.ToolStripStatusLabel1.Text = "収集中";
 			this.ddt.Clear();
 			this.ddt.Columns.Clear();
@@ -285,9 +279,7 @@ namespace WindowsApplication1
 			this.tyuudan = false;
 			try
 			{
-				int num = this.sdt.Rows.Count - 1;
-				int index = 0;
-				while (index <= num)
+				for (int index = 0; index < this.sdt.Rows.Count; index++)
 				{
 					DataRow row = this.sdt.Rows[index];
 					object kouhatu = row[this.c_kouhatu];
@@ -301,21 +293,21 @@ namespace WindowsApplication1
 						// products that share that prefix fall into one entry. For example,
 						// 123456789A01 and 123456789B02 share the prefix 123456789.
 						string filter = "薬価基準コード like '" + EscapeLikeValue(Strings.Left(Conversions.ToString(code), 9)) + "%'";
-						DataRow[] source = this.ddt.Select(filter);
-						if (source.Length > 0)
+						DataRow[] matches = this.ddt.Select(filter);
+						if (matches.Length > 0)
 						{
 							// When a later brand-name drug shares the 9-character prefix, its
 							// names are joined onto the existing entry with a full-width period,
 							// giving for example NameA．NameB. This uses the first match only.
-							source[0]["漢字名称"] = Operators.ConcatenateObject(Operators.ConcatenateObject(source[0]["漢字名称"], "．"), row[this.c_name]);
-							source[0]["カナ名称"] = Operators.ConcatenateObject(Operators.ConcatenateObject(source[0]["カナ名称"], "．"), row[this.c_namek]);
+							matches[0]["漢字名称"] = Operators.ConcatenateObject(Operators.ConcatenateObject(matches[0]["漢字名称"], "．"), row[this.c_name]);
+							matches[0]["カナ名称"] = Operators.ConcatenateObject(Operators.ConcatenateObject(matches[0]["カナ名称"], "．"), row[this.c_namek]);
 						}
 						else
 						{
-							array[0] = Conversions.ToString(code);
-							array[1] = Conversions.ToString(row[this.c_name]);
-							array[2] = Conversions.ToString(row[this.c_namek]);
-							this.ddt.Rows.Add(array);
+							values[0] = Conversions.ToString(code);
+							values[1] = Conversions.ToString(row[this.c_name]);
+							values[2] = Conversions.ToString(row[this.c_namek]);
+							this.ddt.Rows.Add(values);
 						}
 					}
 					this.ToolStripStatusLabel2.Text = index.ToString();
@@ -324,7 +316,6 @@ namespace WindowsApplication1
 					{
 						break;
 					}
-					index = checked(index + 1);
 				}
 			}
 			catch (Exception ex)
@@ -358,7 +349,7 @@ namespace WindowsApplication1
 		{
 			// A single array is reused for every row. Rows.Add copies the values into the new row,
 			// so overwriting the array on the next pass does not change rows already added.
-			string[] array = new string[7];
+			string[] values = new string[7];
 			this.ToolStripStatusLabel1.Text = "作成中";
 			this.d2dt.Clear();
 			this.d2dt.Columns.Clear();
@@ -372,45 +363,42 @@ namespace WindowsApplication1
 			this.tyuudan = false;
 			try
 			{
-				int num = this.sdt.Rows.Count - 1;
-				int index = 0;
-				while (index <= num)
+				for (int index = 0; index < this.sdt.Rows.Count; index++)
 				{
 					DataRow row = this.sdt.Rows[index];
 					object code = row[this.c_code];
 					string filter = "薬価基準コード like '" + EscapeLikeValue(Strings.Left(Conversions.ToString(code), 9)) + "%'";
-					DataRow[] source = this.ddt.Select(filter);
-					array[0] = Conversions.ToString(row[this.c_name]);
-					array[1] = Conversions.ToString(row[this.c_namek]);
-					object drc = row[this.c_kouhatu];
-					if (Operators.ConditionalCompareObjectEqual(drc, this.t_kouhatu, false))
+					DataRow[] matches = this.ddt.Select(filter);
+					values[0] = Conversions.ToString(row[this.c_name]);
+					values[1] = Conversions.ToString(row[this.c_namek]);
+					object kouhatu = row[this.c_kouhatu];
+					if (Operators.ConditionalCompareObjectEqual(kouhatu, this.t_kouhatu, false))
 					{
-						array[2] = "後発";
+						values[2] = "後発";
 					}
 					else
 					{
-						array[2] = "";
+						values[2] = "";
 					}
-					if (source.Length > 0)
+					if (matches.Length > 0)
 					{
-						array[3] = Conversions.ToString(source[0]["漢字名称"]);
-						array[4] = Conversions.ToString(source[0]["カナ名称"]);
+						values[3] = Conversions.ToString(matches[0]["漢字名称"]);
+						values[4] = Conversions.ToString(matches[0]["カナ名称"]);
 					}
 					else
 					{
-						array[3] = "";
-						array[4] = "";
+						values[3] = "";
+						values[4] = "";
 					}
-					array[5] = Conversions.ToString(row[this.c_rcode]);
-					array[6] = Conversions.ToString(row[this.c_code]);
-					this.d2dt.Rows.Add(array);
+					values[5] = Conversions.ToString(row[this.c_rcode]);
+					values[6] = Conversions.ToString(row[this.c_code]);
+					this.d2dt.Rows.Add(values);
 					this.ToolStripStatusLabel2.Text = index.ToString();
 					Application.DoEvents();
 					if (this.tyuudan)
 					{
 						break;
 					}
-					index = checked(index + 1);
 				}
 			}
 			catch (Exception ex)
@@ -442,9 +430,7 @@ namespace WindowsApplication1
 				this.ComboBox6.Items.Clear();
 				this.ComboBox10.Items.Clear();
 				this.ComboBox11.Items.Clear();
-				int index = 0;
-				int num = this.d3dt.Columns.Count - 1;
-				for (int i = index; i <= num; i = checked(i + 1))
+				for (int i = 0; i < this.d3dt.Columns.Count; i++)
 				{
 					this.ComboBox5.Items.Add("C" + i);
 					this.ComboBox6.Items.Add("C" + i);
@@ -494,12 +480,10 @@ namespace WindowsApplication1
 		{
 			this.ToolStripStatusLabel1.Text = "作成中";
 			this.tyuudan = false;
-			bool flag;
+			bool fill;
 			try
 			{
-				int num = this.d3dt.Rows.Count - 1;
-				int index = 0;
-				while (index <= num)
+				for (int index = 0; index < this.d3dt.Rows.Count; index++)
 				{
 					DataRow row = this.d3dt.Rows[index];
 					object code = row[this.c2_code];
@@ -508,23 +492,21 @@ namespace WindowsApplication1
 					// rows are also filled whatever their marker.
 					if (this.c2_kouhatu == "なし")
 					{
-						flag = true;
+						fill = true;
 					}
 					else if (Conversions.ToBoolean(Operators.AndObject(this.CheckBox1.Checked, Operators.CompareObjectNotEqual(row[this.c2_kouhatu], this.TextBox4.Text, false))))
 					{
-						flag = false;
+						fill = false;
 					}
 					else
 					{
-						flag = true;
+						fill = true;
 					}
-					DataRow[] source = this.ddt.Select(filter);
-					// The non-short-circuit & is used so both sides are always evaluated, which
-					// has no effect here because both are plain booleans.
-					if (source.Length > 0 & flag)
+					DataRow[] matches = this.ddt.Select(filter);
+					if (matches.Length > 0 && fill)
 					{
-						row[this.c2_name] = source[0]["漢字名称"];
-						row[this.c2_namek] = source[0]["カナ名称"];
+						row[this.c2_name] = matches[0]["漢字名称"];
+						row[this.c2_namek] = matches[0]["カナ名称"];
 					}
 					else
 					{
@@ -537,7 +519,6 @@ namespace WindowsApplication1
 					{
 						break;
 					}
-					index = checked(index + 1);
 				}
 			}
 			catch (Exception ex)
@@ -575,22 +556,17 @@ namespace WindowsApplication1
 					// The bound object must be a DataTable. A table's Rows has no uncommitted new-row
 					// placeholder, so that row is never written.
 					DataTable table = (DataTable)this.DataGridView1.DataSource;
-					int num = table.Rows.Count - 1;
-					int index = 0;
-					while (index <= num)
+					for (int index = 0; index < table.Rows.Count; index++)
 					{
 						string line = "";
-						int num2 = table.Columns.Count - 1;
-						int index2 = 0;
-						while (index2 <= num2)
+						for (int column = 0; column < table.Columns.Count; column++)
 						{
 							line = line + "\"";
-							line = Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject(line, table.Rows[index][index2]), "\""));
-							if (index2 < table.Columns.Count - 1)
+							line = Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject(line, table.Rows[index][column]), "\""));
+							if (column < table.Columns.Count - 1)
 							{
 								line += ",";
 							}
-							index2 = checked(index2 + 1);
 						}
 						csv.WriteLine(line);
 						this.ToolStripStatusLabel2.Text = index.ToString();
@@ -599,7 +575,6 @@ namespace WindowsApplication1
 						{
 							break;
 						}
-						index = checked(index + 1);
 					}
 				}
 				catch (Exception ex)
